@@ -1,3 +1,7 @@
+using System;
+using System.IO;
+using System.Runtime.InteropServices;
+
 namespace Emulator {
     public class Emx8 {
 
@@ -80,6 +84,21 @@ namespace Emulator {
 
         public void XtInit() {    // Extended timesharing
             uflag=usint=svr=0;
+        }
+
+        // The names are ANSI strings that are valid only during this call.
+        public unsafe void OpenDevices(IntPtr df, IntPtr rk, IntPtr rdr, IntPtr pnch, ref int msk) {
+
+            df32=Module1.fopen(df,"r+b");
+            rk05=Module1.fopen(rk,"r+b");
+
+            // Bit 0x01 of msk selects the reader and bit 0x02 selects the punch.
+            if (((msk) & 0x01) != 0) ptr=Module1.fopen(rdr,"rb");
+
+            if (((msk) & 0x02) != 0) {
+                ptp=Module1.fopen(pnch,"ab");
+                if (ptp != null) Plen=(int)new FileInfo(Marshal.PtrToStringAnsi(pnch)).Length;
+            }
         }
 
         public unsafe void CloseDevices(ref int msk) {

@@ -32,9 +32,9 @@ Partial Public Class Rdr_Punch
     Dim Tmp As Integer
 
     Private Sub Rdr_Punch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim currentProcess As Process = Process.GetCurrentProcess()
-        ' SysPath ends with a backslash so file names can be appended directly.
-        SysPath = Path.GetDirectoryName(currentProcess.MainModule.FileName) + "\"
+        ' SysPath is the program's folder and ends with the platform's separator so file names
+        ' can be appended directly.
+        SysPath = Path.GetDirectoryName(Application.ExecutablePath) + Path.DirectorySeparatorChar
         ' The boxes get the bare names before SysPath is prepended, so they show only the file
         ' name.
         RK05_File.Text = DefRK05
