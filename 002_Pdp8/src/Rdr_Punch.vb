@@ -41,6 +41,7 @@ Partial Public Class Rdr_Punch
         DF32_File.Text = DefDF32
         DefRK05 = SysPath & DefRK05
         DefDF32 = SysPath & DefDF32
+        DefPtr = SysPath & DefPtr
         SetIo(3)
         RKBoot.Checked = True
     End Sub

@@ -32,6 +32,8 @@ Public Class PanelTests
         File.WriteAllText(PunchFile, "12345")
         Dim Panel = OpenPanel()
         Assert.Equal("PTR:rdr.txt", Panel.Reader.Text)
+        ' The reader's tape is looked for beside the program too, whatever the working folder.
+        Assert.Equal(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "rdr.txt"), GetType(Rdr_Punch).GetField("DefPtr", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Panel))
         Assert.Equal("rk05.dsk", Panel.RK05_File.Text)
         Assert.Equal("df32.dsk", Panel.DF32_File.Text)
         Assert.True(Panel.RKBoot.Checked)
