@@ -8,7 +8,8 @@ Public Class PanelTests
     Implements IDisposable
 
     ' The panel's folder is the program's, which under the test host is the host's own.
-    Private Shared ReadOnly PunchFile As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "punch.txt")
+    Private Shared ReadOnly ProgramFolder As String = Path.GetDirectoryName(Application.ExecutablePath)
+    Private Shared ReadOnly PunchFile As String = Path.Combine(ProgramFolder, "punch.txt")
 
     Public Sub Dispose() Implements IDisposable.Dispose
         File.Delete(PunchFile)
@@ -33,7 +34,7 @@ Public Class PanelTests
         Dim Panel = OpenPanel()
         Assert.Equal("PTR:rdr.txt", Panel.Reader.Text)
         ' The reader's tape is looked for beside the program too, whatever the working folder.
-        Assert.Equal(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "rdr.txt"), GetType(Rdr_Punch).GetField("DefPtr", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Panel))
+        Assert.Equal(Path.Combine(ProgramFolder, "rdr.txt"), GetType(Rdr_Punch).GetField("DefPtr", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Panel))
         Assert.Equal("rk05.dsk", Panel.RK05_File.Text)
         Assert.Equal("df32.dsk", Panel.DF32_File.Text)
         Assert.True(Panel.RKBoot.Checked)
