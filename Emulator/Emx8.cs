@@ -89,14 +89,14 @@ namespace Emulator {
         // The names are ANSI strings that are valid only during this call.
         public unsafe void OpenDevices(IntPtr df, IntPtr rk, IntPtr rdr, IntPtr pnch, ref int msk) {
 
-            df32=Module1.fopen(df,"r+b");
-            rk05=Module1.fopen(rk,"r+b");
+            df32=CRuntime.fopen(df,"r+b");
+            rk05=CRuntime.fopen(rk,"r+b");
 
             // Bit 0x01 of msk selects the reader and bit 0x02 selects the punch.
-            if (((msk) & 0x01) != 0) ptr=Module1.fopen(rdr,"rb");
+            if (((msk) & 0x01) != 0) ptr=CRuntime.fopen(rdr,"rb");
 
             if (((msk) & 0x02) != 0) {
-                ptp=Module1.fopen(pnch,"ab");
+                ptp=CRuntime.fopen(pnch,"ab");
                 if (ptp != null) Plen=(int)new FileInfo(Marshal.PtrToStringAnsi(pnch)).Length;
             }
         }
@@ -104,19 +104,19 @@ namespace Emulator {
         public unsafe void CloseDevices(ref int msk) {
 
             if (df32 != null)
-                Module1.fclose(df32);
+                CRuntime.fclose(df32);
 
             if (rk05 != null)
-                Module1.fclose(rk05);
+                CRuntime.fclose(rk05);
 
             // Bit 0x02 of msk selects the punch and bit 0x01 selects the reader.
-            if (ptp != null && (((msk) & 0x02) != 0)) Module1.fclose(ptp);
+            if (ptp != null && (((msk) & 0x02) != 0)) CRuntime.fclose(ptp);
 
-            if (ptr != null && (((msk) & 0x01) != 0)) Module1.fclose(ptr);
+            if (ptr != null && (((msk) & 0x01) != 0)) CRuntime.fclose(ptr);
 
-            Module1.fclose(rx50a);
-            Module1.fclose(rx50b);
-            Module1.fclose(tx);
+            CRuntime.fclose(rx50a);
+            CRuntime.fclose(rx50b);
+            CRuntime.fclose(tx);
         }
 
         unsafe void group3(int *acc, int *mmq, int xmd) {

@@ -7,7 +7,7 @@ namespace Emulator {
     public struct _iobuf { }
 
     // The emulator's C runtime calls. Mono's configuration maps msvcrt.dll to the platform's libc.
-    public static unsafe class Module1 {
+    public static unsafe class CRuntime {
 
         const int EOF = -1;
 
