@@ -70,16 +70,13 @@ namespace Emulator {
         }
 
         public void XmInit(ref int freg){
-            int t;
 
             // Bits 5-3 give the instruction field and bits 2-0 give the data field; the *l values
             // are the field times 4096. For example, freg=0x1A gives ifl=0x3000 and dfl=0x2000.
-            int t1=freg&0x38;                    //extended memory
-            ifr=t1;
-            ifl=t1<<9;
-            t=(freg&7)<<3;
-            dfr=t;
-            dfl=t<<9;
+            ifr=freg&0x38;                    //extended memory
+            ifl=ifr<<9;
+            dfr=(freg&7)<<3;
+            dfl=dfr<<9;
         }
 
         public void XtInit() {    // Extended timesharing
@@ -93,9 +90,9 @@ namespace Emulator {
             rk05=CRuntime.fopen(rk,"r+b");
 
             // Bit 0x01 of msk selects the reader and bit 0x02 selects the punch.
-            if (((msk) & 0x01) != 0) ptr=CRuntime.fopen(rdr,"rb");
+            if ((msk & 0x01) != 0) ptr=CRuntime.fopen(rdr,"rb");
 
-            if (((msk) & 0x02) != 0) {
+            if ((msk & 0x02) != 0) {
                 ptp=CRuntime.fopen(pnch,"ab");
                 if (ptp != null) Plen=(int)new FileInfo(Marshal.PtrToStringAnsi(pnch)).Length;
             }
@@ -110,9 +107,9 @@ namespace Emulator {
                 CRuntime.fclose(rk05);
 
             // Bit 0x02 of msk selects the punch and bit 0x01 selects the reader.
-            if (ptp != null && (((msk) & 0x02) != 0)) CRuntime.fclose(ptp);
+            if (ptp != null && (msk & 0x02) != 0) CRuntime.fclose(ptp);
 
-            if (ptr != null && (((msk) & 0x01) != 0)) CRuntime.fclose(ptr);
+            if (ptr != null && (msk & 0x01) != 0) CRuntime.fclose(ptr);
 
             CRuntime.fclose(rx50a);
             CRuntime.fclose(rx50b);
@@ -192,7 +189,7 @@ namespace Emulator {
                 case 0x02: {
                     // Swaps the two 6-bit halves of the 12-bit accumulator and keeps the link bit
                     // (0x1000) where it is.
-                    int t=((acc>>6)&0x3f)|((acc<<6))&0x0fff;
+                    int t=((acc>>6)&0x3f)|((acc<<6)&0x0fff);
                     if ((acc&0x1000)!=0) t=t|0x1000;
                     acc=t;
                     break;
