@@ -3,7 +3,7 @@ Option Explicit On
 Public Class VR14
     Private Const BuffSize As Short = 8000
     Private Bm As New Bitmap(512, 512)
-    Private PtBlock(8000) As Point
+    Private PtBlock(BuffSize) As Point
     Private Rng As Integer
     Private Sub VR14_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -21,7 +21,7 @@ Public Class VR14
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim NewColor As Color, I As Integer, L As Integer
+        Dim I As Integer, L As Integer
         ' The inclusive bound covers all 8001 slots of PtBlock.
         For I = 0 To BuffSize
             With PtBlock(I)
@@ -30,8 +30,7 @@ Public Class VR14
                     If L > 0 Then
                         ' Int truncates, so 200 fades to 180 and 1 to 0.
                         L = Int(L * 0.9)
-                        NewColor = Color.FromArgb(0, L, 0)
-                        Bm.SetPixel(.X, .Y, NewColor)
+                        Bm.SetPixel(.X, .Y, Color.FromArgb(0, L, 0))
                         ' An empty slot is skipped on later ticks.
                         If L = 0 Then PtBlock(I) = Point.Empty
                     End If
