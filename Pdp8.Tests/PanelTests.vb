@@ -67,11 +67,11 @@ Public Class PanelTests
     <Fact>
     Public Sub DiskButtonTogglesDf32AndRf08()
         Dim Panel = OpenPanel()
-        Panel.Button2.PerformClick()
-        Assert.Equal("RF08", Panel.Button2.Text)
+        Panel.DF32_Type.PerformClick()
+        Assert.Equal("RF08", Panel.DF32_Type.Text)
         Assert.Equal(1, Panel.Em8.dtyp)
-        Panel.Button2.PerformClick()
-        Assert.Equal("DF32", Panel.Button2.Text)
+        Panel.DF32_Type.PerformClick()
+        Assert.Equal("DF32", Panel.DF32_Type.Text)
         Assert.Equal(0, Panel.Em8.dtyp)
     End Sub
 

@@ -27,7 +27,7 @@ Partial Public Class Rdr_Punch
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents DF32_Type As System.Windows.Forms.Button
     Friend WithEvents Sel_File_2 As System.Windows.Forms.Button
     Friend WithEvents Gbx1 As System.Windows.Forms.GroupBox
     Friend WithEvents RKBoot As System.Windows.Forms.RadioButton
@@ -54,7 +54,7 @@ Partial Public Class Rdr_Punch
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
         Me.Label3 = New System.Windows.Forms.Label
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.DF32_Type = New System.Windows.Forms.Button
         Me.Gbx1 = New System.Windows.Forms.GroupBox
         Me.Rmt = New System.Windows.Forms.CheckBox
         Me.Gbx1.SuspendLayout()
@@ -195,16 +195,16 @@ Partial Public Class Rdr_Punch
         Me.Label3.TabIndex = 13
         Me.Label3.Text = "DF32/RF08"
         '
-        'Button2
+        'DF32_Type
         '
-        Me.Button2.BackColor = System.Drawing.Color.Gray
-        Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button2.Location = New System.Drawing.Point(8, 256)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(72, 24)
-        Me.Button2.TabIndex = 14
-        Me.Button2.Text = "DF32"
-        Me.Button2.UseVisualStyleBackColor = False
+        Me.DF32_Type.BackColor = System.Drawing.Color.Gray
+        Me.DF32_Type.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DF32_Type.Location = New System.Drawing.Point(8, 256)
+        Me.DF32_Type.Name = "DF32_Type"
+        Me.DF32_Type.Size = New System.Drawing.Size(72, 24)
+        Me.DF32_Type.TabIndex = 14
+        Me.DF32_Type.Text = "DF32"
+        Me.DF32_Type.UseVisualStyleBackColor = False
         '
         'Gbx1
         '
@@ -235,7 +235,7 @@ Partial Public Class Rdr_Punch
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Gbx1)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.DF32_Type)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Sel_File_2)
         Me.Controls.Add(Me.Sel_File1)

@@ -48,16 +48,16 @@ Partial Public Class Rdr_Punch
 
 
     Private Sub Reader_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Reader.DragDrop
-        Dim moot() As String
-        moot = CType(e.Data.GetData(DataFormats.FileDrop), String())
+        Dim DroppedFiles() As String
+        DroppedFiles = CType(e.Data.GetData(DataFormats.FileDrop), String())
         ' A multi-file drop is rejected before the reader is closed, so the current tape stays
         ' loaded.
-        If moot.Length > 1 Then
+        If DroppedFiles.Length > 1 Then
             MsgBox("Only 1 file at a time please....")
             Return
         End If
         Em8.CloseDevices(1)
-        DefPtr = moot(0)
+        DefPtr = DroppedFiles(0)
         SetIo(1)
     End Sub
 
@@ -156,14 +156,14 @@ Partial Public Class Rdr_Punch
     Private Sub DFBoot_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub DF32_Type_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DF32_Type.Click
         ' The caption is the only record of the controller type: "DF32" means dtyp 0, "RF08" means
         ' dtyp 1.
-        If Button2.Text = "DF32" Then
-            Button2.Text = "RF08"
+        If DF32_Type.Text = "DF32" Then
+            DF32_Type.Text = "RF08"
             Em8.dtyp = 1
         Else
-            Button2.Text = "DF32"
+            DF32_Type.Text = "DF32"
             Em8.dtyp = 0
         End If
     End Sub
