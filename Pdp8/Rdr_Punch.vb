@@ -29,7 +29,6 @@ Partial Public Class Rdr_Punch
     Dim DefRK05 As String = "rk05.dsk"
     Dim DefDF32 As String = "df32.dsk"
     Dim FLen As Integer = -1
-    Dim Tmp As Integer
 
     Private Sub Rdr_Punch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' SysPath is the program's folder and ends with the platform's separator so file names
@@ -111,8 +110,8 @@ Partial Public Class Rdr_Punch
         SavePunch.RestoreDirectory = True
         SavePunch.FileName = "Punch.txt"
         If SavePunch.ShowDialog() = DialogResult.OK Then
-            FileCopy(SysPath & "punch.txt", SavePunch.FileName)
-            Kill(SysPath & "punch.txt")
+            FileCopy(SysPath & DefPnch, SavePunch.FileName)
+            Kill(SysPath & DefPnch)
         End If
         SetIo(2)
     End Sub
@@ -127,11 +126,10 @@ Partial Public Class Rdr_Punch
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Tmp = Em8.Plen
         ' FLen starts at -1, so the first tick sets the label unless Plen is also -1.
-        If Tmp <> FLen Then
-            FLen = Tmp
-            Punch.Text = "PTP:" & Tmp & " Bytes"
+        If Em8.Plen <> FLen Then
+            FLen = Em8.Plen
+            Punch.Text = "PTP:" & FLen & " Bytes"
         End If
     End Sub
 
