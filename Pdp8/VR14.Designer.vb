@@ -31,7 +31,7 @@ Partial Class VR14
         '
         'Pic1
         '
-        Me.Pic1.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Pic1.BackColor = System.Drawing.Color.FromArgb(0, 0, 64)
         Me.Pic1.Location = New System.Drawing.Point(-4, -1)
         Me.Pic1.Name = "Pic1"
         Me.Pic1.Size = New System.Drawing.Size(512, 512)
